@@ -128,11 +128,15 @@ Public Class VisualBasicAnalyser
         End If
 
         If Info.IsFamilyAndAssembly Then
-            strText = "Friend"
+            strText = "Strict Friend"
         End If
 
         If Info.IsFamilyOrAssembly Then
             strText = "Protected Friend"
+        End If
+
+        If Info.IsAssembly Then
+            strText = "Friend"
         End If
 
         If Info.IsStatic Then

@@ -123,8 +123,7 @@ Public Class MemberInfo
         If Method.IsPrivate Then Part = "Private "
         If Method.IsPublic Then Part = "Public"
         If Method.IsFamily Then Part = "Protected"
-        ' FamilyAndAssembly is labelled "Strict Friend" here, but VisualBasicAnalyser labels it
-        ' "Friend".
+        ' FamilyAndAssembly is labelled "Strict Friend" here, as VisualBasicAnalyser labels it.
         If Method.IsFamilyAndAssembly Then Part = "Strict Friend"
         If Method.IsFamilyOrAssembly Then Part = "Protected Friend"
         If Method.IsAssembly Then Part = "Friend"

@@ -42,6 +42,8 @@ Public Class ClassTests
         Assert.Equal("Public Virtual Abstruct Void MustOverrideSub()", Simple.AnalyseMethod(Method("MustOverrideSub")))
         Assert.Equal("Public GenericMethod  T GenericFunction()", Simple.AnalyseMethod(Method("GenericFunction")))
         Assert.Equal("Public Static HideBySig Boolean Equals( Object objA,  Object objB)", Simple.AnalyseMethod(Equal))
+        Assert.Equal("Friend Sub FriendMethod()", VB.AnalyseMethod(GetType(ScopeSample).GetMethod("FriendMethod", AllMembers)))
+        Assert.Equal("Strict Friend Sub PrivateProtectedMethod()", VB.AnalyseMethod(GetType(ScopeSample).GetMethod("PrivateProtectedMethod", AllMembers)))
     End Sub
 
     <Fact>
@@ -156,6 +158,8 @@ Namespace Global.ClassAnalyser
         Friend Sub FriendMethod()
         End Sub
         Protected Friend Sub ProtectedFriendMethod()
+        End Sub
+        Private Protected Sub PrivateProtectedMethod()
         End Sub
 
         Public Property FriendGetter() As Integer
