@@ -174,6 +174,10 @@ L0:
         ' 現在選択されている属性を取得する処理
         ' 属性を選択していない場合
         Dim dt As DataTable = CType(gridAttributes.DataSource, DataTable)
+        If IsNothing(dt) OrElse dt.DefaultView.Count <= 0 Then
+            propAttribute.SelectedObject = Nothing
+            Exit Sub
+        End If
         Dim bm As BindingManagerBase = Me.BindingContext(dt)
         Dim AttributeName As String = CStr(CType(bm.Current, DataRowView)("Name"))
 
@@ -274,12 +278,12 @@ L0:
                 Else
                     nd = TreeView1.Nodes.Add(NamespaceName, NamespaceName, "Namespace", "Namespace")
                 End If
-                nd.Nodes.Add(ty.Name, ty.Name, "Class", "Class")
 
                 ' The key has the same form as TreeNode.FullPath with PathSeparator ".", and
-                ' LoadClassInformation looks it up that way. If a type name appears again from
-                ' another assembly, the file loaded first keeps the entry.
+                ' LoadClassInformation looks it up that way. If a type name appears again, from
+                ' the same or another assembly, the file loaded first keeps the entry and its node.
                 If Not AssemblyNames.ContainsKey(NamespaceName & "." & ty.Name) Then
+                    nd.Nodes.Add(ty.Name, ty.Name, "Class", "Class")
                     AssemblyNames.Add(NamespaceName & "." & ty.Name, asm.GetName.Name)
                     AssemblyFileNames.Add(NamespaceName & "." & ty.Name, asm.Location)
                 End If
@@ -293,6 +297,7 @@ L0:
 
         Exit Sub
 L0:
+        TreeView1.EndUpdate()
         ThisSystem.ErrorCenter(Err.GetException)
     End Sub
 
@@ -517,6 +522,10 @@ L0:
     '
     '
     Private Sub mnuToolClassInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolClassInfo.Click
+        ' No class has been chosen yet.
+        If IsNothing(c) Then
+            Exit Sub
+        End If
         Dim ci As ClassInfo = New ClassInfo(0, c.Client)
         MsgBox(ci.Scope & " " & ci.Category)
     End Sub

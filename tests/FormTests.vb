@@ -112,6 +112,11 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub ClassInfoMenuDoesNothingBeforeATypeIsChosen()
+        Call New Form1().mnuToolClassInfo.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub ClearMenuEmptiesTheTreeAndTheGrids()
         Dim f = NewForm(ProgramFile)
         ShowType(f, "TestClass")
