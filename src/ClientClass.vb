@@ -22,11 +22,10 @@ Public Class ClientClass
         Dim minfo As System.Reflection.MemberInfo
         Dim ID As Integer
         Attr = System.Reflection.BindingFlags.Instance
-        ' The added values are BindingFlags.NonPublic (32), Public (16) and Static (8), so Attr is
-        ' 60: instance and shared members at every access level. Each flag may be added only once.
-        Attr += 32
-        Attr += 16
-        Attr += 8
+        ' Instance and shared members at every access level. Each flag may be added only once.
+        Attr += System.Reflection.BindingFlags.NonPublic
+        Attr += System.Reflection.BindingFlags.Public
+        Attr += System.Reflection.BindingFlags.Static
 
         For Each minfo In c.GetMembers(Attr)
             ' ID starts at 0 and always equals the member's index in Members, which
