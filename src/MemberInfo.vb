@@ -52,7 +52,6 @@ Public Class MemberInfo
     End Sub
 
     Public Sub GetAttributes()
-        Dim L As New List(Of Object)
         ' Attributes stays Nothing for kinds not listed, such as nested types.
         Select Case Member.MemberType
             Case System.Reflection.MemberTypes.Method
@@ -196,7 +195,6 @@ Public Class MemberInfo
     End Function
 
     Private Function GetEventParameter(ByVal [Event] As EventInfo) As List(Of ParameterInfo)
-        Dim L As New List(Of ParameterInfo)
         Dim T As Type = [Event].EventHandlerType
         ' An event's parameters are those of its delegate's Invoke. PublicValidEvent yields sender
         ' As Object and e As EventArgs.
