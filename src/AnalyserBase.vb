@@ -12,7 +12,7 @@ Public Class OldAnalyser
     ''' <summary>
     ''' Client must be a Type. The CType cast throws for any other object.
     ''' </summary>
-    Private Overloads Sub Analyse2(ByVal Client As Object)
+    Private Overloads Sub Analyse(ByVal Client As Object)
 
         Dim m As AnalyserBase
         m = New VisualBasicAnalyser
