@@ -79,7 +79,7 @@ L0:
         End If
 
         ' When the text is empty, the filter is removed and every member row shows again.
-        If Trim(Len(TextBox1.Text)) = 0 Then
+        If Len(TextBox1.Text) = 0 Then
             dt.DefaultView.RowFilter = ""
         Else
             ' 文字列の検索条件変更
@@ -448,7 +448,7 @@ L0:
 
     '
     '
-    ' MENU-VIEW-VERSION-CLICK
+    ' MENU-HELP-VERSION-CLICK
     '
     '
     Private Sub mnuHelpVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpVersion.Click
